@@ -1,0 +1,60 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label127 As System.Windows.Forms.Label
+    Friend WithEvents Label128 As System.Windows.Forms.Label
+    Friend WithEvents btnPillarRecalc As System.Windows.Forms.Button
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents picPillarGraph As System.Windows.Forms.PictureBox
+    Friend WithEvents btnPillarHome As System.Windows.Forms.Button
+    Friend WithEvents btnPillarZoomOut As System.Windows.Forms.Button
+    Friend WithEvents btnPillarZoomIn As System.Windows.Forms.Button
+    Friend WithEvents rdoPillarDirectX As System.Windows.Forms.RadioButton
+    Friend WithEvents Label129 As System.Windows.Forms.Label
+    Friend WithEvents rdoPillarDirectY As System.Windows.Forms.RadioButton
+    Friend WithEvents Label130 As System.Windows.Forms.Label
+    Friend WithEvents Label131 As System.Windows.Forms.Label
+    Friend WithEvents Label132 As System.Windows.Forms.Label
+    Friend WithEvents Label133 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label134 As System.Windows.Forms.Label
+    Friend WithEvents Label135 As System.Windows.Forms.Label
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents Label136 As System.Windows.Forms.Label
+    Friend WithEvents dgvAnchorGraphList As System.Windows.Forms.DataGridView
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents btnShowCalcFlow As System.Windows.Forms.Button
+    Friend WithEvents grpBase As System.Windows.Forms.GroupBox
+    Friend WithEvents lblTekkinhi2 As System.Windows.Forms.Label
+    Friend WithEvents lblTekkinhi As System.Windows.Forms.Label
+    Friend WithEvents txtTekkinhi As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents txtShortLoad As System.Windows.Forms.TextBox
+    Friend WithEvents lblBUS5Strength As System.Windows.Forms.Label
+    Friend WithEvents btnShowSendanExpAnc As System.Windows.Forms.Button
+    Friend WithEvents btnShowMageExpRc As System.Windows.Forms.Button
+    Friend WithEvents btnShowSendanExpRc As System.Windows.Forms.Button
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents btnLicence As System.Windows.Forms.Button
+    Friend WithEvents mnuFileImportStress As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewDispKeyPlan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViewKigouList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dgvColumnList As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents cmbColumnLoc As System.Windows.Forms.ComboBox
+    Friend WithEvents txtColumnInfo As System.Windows.Forms.TextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmbColumnGroup As System.Windows.Forms.ComboBox
+    Friend WithEvents txtGammaValueX As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+
+End Class
