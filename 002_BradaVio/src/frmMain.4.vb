@@ -5,67 +5,6 @@ Imports System.IO
 Imports VB = Microsoft.VisualBasic
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
-    Private g_strDBVer As String
-    Private g_AppNameWithVersion As String
-    Public lbooInitflg As Boolean
-
-    Public ginCalreLin As fzGraph
-    Public ginPillar As fzGraph
-    Public ginPlan As fzGraph
-    Public g_sArrOneColumnCalreLinGraphList(,) As String
-    Public g_sArrOneColumnPillarGraphList(,) As String
-
-    Public g_sArrCalreLinGraphListCol(,) As System.Drawing.Color
-    Public g_sArrPillarGraphListCol(,) As System.Drawing.Color
-
-    Dim bShown As Boolean
-    Public m_bInitdgvList As Boolean
-    Private g_nSetClm() As Integer
-
-    Friend WithEvents txtGammaValueY As System.Windows.Forms.TextBox
-    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
-    Friend WithEvents picPillarPlan As System.Windows.Forms.PictureBox
-    Friend WithEvents picRCPillar As System.Windows.Forms.PictureBox
-    Friend WithEvents btnBaseInfo As System.Windows.Forms.Button
-    Friend WithEvents dgvCalreLinGraphList As System.Windows.Forms.DataGridView
-    Friend WithEvents tpgAnchor As System.Windows.Forms.TabPage
-    Friend WithEvents txtStressSum As System.Windows.Forms.TextBox
-    Friend WithEvents txtStirCornerNum As System.Windows.Forms.TextBox
-    Friend WithEvents txtStirSideNum As System.Windows.Forms.TextBox
-    Friend WithEvents txtStirMidNum As System.Windows.Forms.TextBox
-    Friend WithEvents txtStirValidSetNum As System.Windows.Forms.TextBox
-    Friend WithEvents dgvCalcReinStress As System.Windows.Forms.DataGridView
-    Friend WithEvents tpgPillarGraph As System.Windows.Forms.TabPage
-    Friend WithEvents PicMainBeamStalap As System.Windows.Forms.PictureBox
-    Friend WithEvents Label28 As System.Windows.Forms.Label
-    Friend WithEvents Label27 As System.Windows.Forms.Label
-    Friend WithEvents Label26 As System.Windows.Forms.Label
-    Friend WithEvents Label25 As System.Windows.Forms.Label
-    Friend WithEvents Label24 As System.Windows.Forms.Label
-    Friend WithEvents Label23 As System.Windows.Forms.Label
-    Friend WithEvents TextBox15 As System.Windows.Forms.TextBox
-    Friend WithEvents Label22 As System.Windows.Forms.Label
-    Friend WithEvents txtAnchorStress As System.Windows.Forms.TextBox
-    Friend WithEvents picCalreLinGraph As System.Windows.Forms.PictureBox
-    Friend WithEvents lblStressCorT As System.Windows.Forms.Label
-    Friend WithEvents picAnchor01 As System.Windows.Forms.PictureBox
-    Friend WithEvents picAnchor02 As System.Windows.Forms.PictureBox
-    Friend WithEvents grpAnchor As System.Windows.Forms.GroupBox
-    Friend WithEvents txtStirIsolateNum As System.Windows.Forms.TextBox
-    Friend WithEvents txtStirNum As System.Windows.Forms.TextBox
-    Friend WithEvents txtStirValidAllNum As System.Windows.Forms.TextBox
-    Friend WithEvents txtJudge As System.Windows.Forms.TextBox
-    Friend WithEvents txtStirPower As System.Windows.Forms.TextBox
-    Friend WithEvents txtResultStress As System.Windows.Forms.TextBox
-    Friend WithEvents txtStirShape As System.Windows.Forms.TextBox
-    Friend WithEvents btnEnvironment As System.Windows.Forms.Button
-    Friend WithEvents dgvPillarGraphList As System.Windows.Forms.DataGridView
-    Friend WithEvents picPillarGraph As System.Windows.Forms.PictureBox
-    Friend WithEvents dgvAnchorGraphList As System.Windows.Forms.DataGridView
-    Friend WithEvents grpBase As System.Windows.Forms.GroupBox
-    Friend WithEvents dgvColumnList As System.Windows.Forms.DataGridView
-    Friend WithEvents txtGammaValueX As System.Windows.Forms.TextBox
-
     Public Sub setAnchorNumColor(ByVal nKind As Integer)
         Dim orgColor As Color
         orgColor = System.Drawing.SystemColors.Control

@@ -66,6 +66,40 @@ Partial Public Class frmPrint
     '柱リスト表のプリント用定数
     Private Const PR_LISTMAX As Integer = 45    '1ページあたりの行数
 
+    '表示種類(g_nDispKind)　床スラブはCMODE_FLOOR_SLAB_NONEからの連番
+    Private Const CMODE_COLUMNLIST As Integer = 1
+    Private Const CMODE_NCGRAPH As Integer = 2
+    Private Const CMODE_PILLARGRAPH As Integer = 3
+    Private Const CMODE_ANCGRAPH As Integer = 4
+    Private Const CMODE_NCBASEKEYPLAN As Integer = 5
+    Private Const CMODE_PILLARKEYPLAN As Integer = 6
+    Private Const CMODE_FLOOR_SLAB_NONE As Integer = 7
+    Private Const CMODE_FLOOR_SLAB_CALRELIN As Integer = 8
+    Private Const CMODE_FLOOR_SLAB_PILLAR As Integer = 9
+    'キープラン・床スラブの描画種類
+    Private Const DRAWTYPE_CALRELIN As Integer = 1
+    Private Const DRAWTYPE_PILLAR As Integer = 2
+    'ページ移動(setCurrentPage)
+    Private Const PAGE_HOME As Integer = 1
+    Private Const PAGE_PREV As Integer = 2
+    Private Const PAGE_NEXT As Integer = 3
+    Private Const PAGE_END As Integer = 4
+    'マウスボタン
+    Private Const CMD_MOUSE_L As Integer = 1
+    Private Const CMD_MOUSE_R As Integer = 2
+    Private Const CMD_MOUSE_M As Integer = 3
+    'ボタンコマンド
+    Private Const CMD_BTNHOME As Integer = fzGraph.INCOM_HOME
+    Private Const CMD_BTNZOOMIN As Integer = fzGraph.INCOM_ZOOMIN
+    Private Const CMD_BTNZOOMOUT As Integer = fzGraph.INCOM_ZOOMOUT
+    '文字の基点(左上・右上)と高さ(mm)、線色、空欄
+    Private Const cTextPitch10 As Integer = 7
+    Private Const cTextPitch12 As Integer = 9
+    Private Const CENTER_RIGHT As Integer = 3
+    Private Const ZERO As Integer = 0
+    Private Const cBlack As Integer = 0
+    Private Const HYPHEN As String = "-"
+
     Private g_nColumnListPage As Integer = 1 '現列リストのページ数
     Private g_nCurrentColumnPage As Integer = -1    '現列のページ
     Private g_nListRow As Integer

@@ -657,7 +657,7 @@ Module gCommon
     ''' <summary>
     ''' Pass a negative value to keep the current line type, width or colour.
     ''' </summary>
-    Public Sub setGLineType(ByRef objGin As fzGraph, ByVal nLineType As Integer, ByVal sLineWidth As Single, ByVal nLineColor As Integer)
+    Public Sub setGLineType(ByRef objGin As fzGraph, Optional ByVal nLineType As Integer = -1, Optional ByVal sLineWidth As Single = -1, Optional ByVal nLineColor As Integer = -1)
         If nLineType >= 0 Then
             objGin.setCurrentLineType(nLineType)
         End If

@@ -53,6 +53,13 @@ Module gDefine
 
     ' NCベース検定用構造体定義
     Public m_nHybrid As Integer
+    ' m_nHybrid の値　1:赤(アンカー)　2:青(RC)
+    Public Enum enmHybrid
+        CB = 1
+        RC = 2
+    End Enum
+    Public Const FORYMER As Integer = enmHybrid.CB
+    Public Const NEWER As Integer = enmHybrid.RC
 
 
     Public m_ncL1 As Double
@@ -200,6 +207,9 @@ Module gDefine
     ''' Upper bound 4, so it holds five elements.
     ''' </summary>
     Public m_clmFloorSlabInfo(4) As gCommon.FLOORSLABINFO
+    ' 床スラブの方向数(XL,XR,YL,YR)と未検定の結果
+    Public Const FLOOR_MAX As Integer = 4
+    Public Const RESULT_NONE As Integer = 0
 
     ' 株式会社　日鉄エンジニアリング
     Public Const cstrSoftName1 As String = "BUS-"           ' ＢＵＳ－６（科学計算）
@@ -215,6 +225,17 @@ Module gDefine
     Public lbooChangeflg As Boolean
 
     Public Const cstrSoftName9 As String = "柱脚検定プログラム取込テンプレート"    ' プログラム取込型
+    ' 読込ソフト種別(frmImportOption.initDialog の番号)
+    Public Enum enmAppNo
+        BUS = 1
+        BUILD = 2
+        SS1 = 3
+        BRAIN2 = 4
+        SEIN_Pillar = 5
+        DENCO_ACE3 = 6
+        EXCEL = 9
+    End Enum
+    Public m_AppNo As enmAppNo
 
     Public m_strFullPathName As String = ""
 
@@ -391,6 +412,23 @@ Module gDefine
     ''' Only indices 0 to 2 exist, so any other index throws IndexOutOfRangeException.
     ''' </summary>
     Public m_strColumnCorT() As String = {"不能", "圧縮", "引張"}
+    ' m_pillar.nColumnCorT の値(m_strColumnCorT の添字)
+    Public Enum enmColmunRange
+        jump = 0
+        comp = 1
+        pull = 2
+    End Enum
+    ' 柱位置(m_strColumnLoc の添字)　RCの一般柱は2
+    Public Enum enmColumnLoc
+        [long] = 2
+        independent = 3
+        independentRC = 3
+    End Enum
+    ' アンカー検定の応力モード　2:短期　3:終局
+    Public Enum eCorT
+        enCORTemp = 2
+        enCORFinal = 3
+    End Enum
 
     ' 原点座標の偏位量
     Public g_prOffX As Double
@@ -446,6 +484,8 @@ Module gDefine
 
     ' 一次設計用検定比
     Public m_nState As Integer
+    ' 新規(状態0)の柱リストは追加行を持つ
+    Public Const STATE_NUM0_ADD_CANCEL As Integer = 0
 
 
     Public m_dirty As Boolean
