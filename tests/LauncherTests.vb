@@ -10,18 +10,22 @@ Public Class LauncherTests
         Assert.False(laucher.gSolutionCommon.licenseCheck())
     End Sub
 
-    <Fact>
-    Public Sub StartRedProgramStartsItFromWorkingFolderAndCloses()
+    <Theory>
+    <InlineData("btnStartAnc_Click", "NCベースExⅡV3柱脚検定【赤】")>
+    <InlineData("btnStartRC_Click", "NCベースExⅡV3柱脚検定【青】")>
+    <InlineData("btnStartP_Anc_Click", "NCベースP柱脚検定【赤】")>
+    <InlineData("btnStartP_RC_Click", "NCベースP柱脚検定【青】")>
+    Public Sub StartButtonStartsItsProgramFromWorkingFolderAndCloses(handler As String, program As String)
         Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(dir)
-        Dim prog As String = Path.Combine(dir, "NCベースP柱脚検定【赤】")
+        Dim prog As String = Path.Combine(dir, program)
         File.WriteAllText(prog, "#!/bin/sh" & vbLf & "touch started" & vbLf)
         Process.Start("chmod", "+x """ & prog & """").WaitForExit()
         Dim oldDir As String = Environment.CurrentDirectory
         Dim frm As New laucher.frmlaunchMain()
         Try
             Environment.CurrentDirectory = dir
-            GetType(laucher.frmlaunchMain).GetMethod("btnStartP_Anc_Click", BindingFlags.Instance Or BindingFlags.NonPublic) _
+            GetType(laucher.frmlaunchMain).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic) _
                 .Invoke(frm, New Object() {Nothing, EventArgs.Empty})
             Dim marker As String = Path.Combine(dir, "started")
             Dim waitUntil As Date = Now.AddSeconds(10)
