@@ -66,8 +66,8 @@ Partial Public Class frmMain
 
         If frmWin.m_bResult Then
             setShowGamma(m_Env.dGammaCoefficientX, m_Env.dGammaCoefficientY)
-            ' Stops at RowCount - 2, so the grid's last row is not relabelled.
-            For r = 0 To dgvColumnList.RowCount - 2
+            ' Every column row is relabelled; the new-row line, when the grid has one, is not.
+            For r = 0 To dgvColumnList.RowCount - IIf(dgvColumnList.AllowUserToAddRows, 2, 1)
                 ' Columns 1 and 3 hold the X and Y keys. Columns 2 and 4 receive their labels.
                 dgvColumnList.Item(2, r).Value = getKeyPlanLabel("X", dgvColumnList.Item(1, r).Value)
                 dgvColumnList.Item(4, r).Value = getKeyPlanLabel("Y", dgvColumnList.Item(3, r).Value)

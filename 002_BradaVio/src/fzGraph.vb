@@ -1061,6 +1061,8 @@ Public Class fzGraph
 
         ' With millimetre page units, device coordinates here are paper millimetres.
         e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        ' The last text of the page before leaves its translation; Mono hands every page the same Graphics.
+        e.Graphics.ResetTransform()
 
         g_bPrinter = True
         SetDevHeight(m_dPaper_H)
