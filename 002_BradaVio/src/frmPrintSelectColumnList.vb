@@ -80,9 +80,7 @@ Public Class frmPrintSelectColumnList
                 .Cells(5).Value = frmMain.dgvColumnList.Item(5, i).Value
                 .Cells(6).Value = frmMain.dgvColumnList.Item(6, i).Value
                 .Cells(7).Value = frmMain.dgvColumnList.Item(7, i).Value
-                ' The remarks column is read from source column 10, not 8, so the main list needs
-                ' at least 11 columns.
-                .Cells(8).Value = frmMain.dgvColumnList.Item(10, i).Value
+                .Cells(8).Value = frmMain.dgvColumnList.Item(13, i).Value
             End With
             DataGridView1.Rows.Add(row)
         Next
