@@ -673,7 +673,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btnRecalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalreLinRecalc.Click
+    Private Sub btnRecalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalreLinRecalc.Click, btnPillarRecalc.Click
 
         CalculateOneColumn(m_nManagementID)
     End Sub
