@@ -23,4 +23,15 @@ Friend Module FileJobs
         MainStart.Program(frm, "mdlDB").GetMethod("getDataTable").Invoke(Nothing, args)
         Return args(0)
     End Function
+
+    ''' <summary>Each row of the query as its values joined with ",", e.g. "300,100".</summary>
+    Friend Function Rows(frm As Form, sql As String) As List(Of String)
+        Return Table(frm, sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray.Select(Function(v) CStr(v & "")))).ToList()
+    End Function
+
+    ''' <summary>Each row of the column list (dgvColumnList) as its cell texts joined with "|".</summary>
+    Friend Function ColumnList(frm As Form) As List(Of String)
+        Dim g As DataGridView = MainStart.Member(frm, "dgvColumnList")
+        Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value & "")))).ToList()
+    End Function
 End Module

@@ -384,12 +384,11 @@ Partial Public Class frmMain
         setListColumnWidth()
     End Sub
 
-    Public Function FileReadWriteMulti(ByVal strFilePath As String, ByVal strTitle As String, ByVal strTitle2 As String, ByVal strKomoku As String, ByVal strNaiyo As String, ByVal BooRead As Boolean) As Boolean
+    Public Function FileReadWriteMulti(ByVal strFilePath As String, ByVal strTitle As String, ByVal strTitle2 As String, ByVal strKomoku As String, ByRef strNaiyo As String, ByVal BooRead As Boolean) As Boolean
         Dim boosuccess As Boolean = True
         Dim objReader As StreamReader = Nothing
         Dim strLine As String
         Dim objWriter As StreamWriter = Nothing
-        Dim bSuccess As Boolean = True
         ' A missing file counts as success, with nothing read and nothing written.
         If Not fileExists(strFilePath) Then
             Return True
@@ -461,6 +460,6 @@ Partial Public Class frmMain
                 objWriter.Close()
             End If
         End If
-        Return bSuccess
+        Return boosuccess
     End Function
 End Class
