@@ -19,9 +19,14 @@ Public Class FileJobTests
         Dialogs.Click(f, If(f.Controls.OfType(Of Button)().Any(Function(b) b.Text.Contains("いいえ")), "いいえ", "No"))
     End Sub
 
-    ''' <summary>The document: column list, key plan labels and stresses.</summary>
+    ''' <summary>The document: column list, then every row of the work tables (labels, columns, stresses).</summary>
     Private Shared Function Document(frm As Form) As List(Of String)
-        Return FileJobs.ColumnList(frm).Concat(FileJobs.Rows(frm, "SELECT * FROM Tm_KeyplanLabel ORDER BY Mark, MarkNo")).Concat(FileJobs.Rows(frm, "SELECT * FROM Tm_PillarList ORDER BY ManagementID")).Concat(FileJobs.Rows(frm, "SELECT * FROM Tm_CommonInfo")).Concat(FileJobs.Rows(frm, "SELECT * FROM Tm_StrengthCaluculationSI2 ORDER BY ManagementID")).Concat(FileJobs.Rows(frm, "SELECT * FROM Tm_StrengthCaluculationSI ORDER BY ManagementID")).ToList()
+        Dim doc As List(Of String) = FileJobs.ColumnList(frm)
+        For Each table As String In {"Tm_KeyplanLabel ORDER BY Mark, MarkNo", "Tm_PillarList ORDER BY ManagementID", "Tm_CommonInfo",
+                                     "Tm_StrengthCaluculationSI ORDER BY ManagementID", "Tm_StrengthCaluculationSI2 ORDER BY ManagementID"}
+            doc.AddRange(FileJobs.Rows(frm, "SELECT * FROM " & table))
+        Next
+        Return doc
     End Function
 
     <Theory, InlineData("red"), InlineData("blue")>
