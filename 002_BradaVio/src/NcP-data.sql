@@ -145,8 +145,8 @@ INSERT INTO T_PillarMasterListP VALUES (2, '□-400x400x19', 400, '角形鋼管'
 INSERT INTO T_PillarMasterListP VALUES (3, '□-400x400x22', 400, '角形鋼管');
 INSERT INTO T_PillarMasterListP VALUES (4, '□-500x500x22', 500, '角形鋼管');
 INSERT INTO T_PillarMasterListP VALUES (5, '□-500x500x25', 500, '角形鋼管');
-INSERT INTO T_PillarMasterListP VALUES (6, '○-400x12', 400, '円形鋼管');
-INSERT INTO T_PillarMasterListP VALUES (7, '○-400x16', 400, '円形鋼管');
+INSERT INTO T_PillarMasterListP VALUES (6, 'φ-400x12', 400, '円形鋼管');
+INSERT INTO T_PillarMasterListP VALUES (7, 'φ-400x16', 400, '円形鋼管');
 
 -- Column materials by classification (names the calculation knows).
 CREATE TABLE T_PillarMaterialList (
