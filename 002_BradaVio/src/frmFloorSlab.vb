@@ -119,15 +119,9 @@ Public Class frmFloorSlab
         Return strLabel & dQ.ToString("0.00") & " - " & dQa.ToString("0.00") & " = " & dShort.ToString("0.00") & " kN"
     End Function
 
-    ' The stored entry, or an empty one when the table has no slot for this column yet.
+    ' The stored entry (the table is sized by New, Open and Import).
     Private Function getStoredInfo(ByVal nManagementID As Integer, ByVal nLoc As Integer) As gCommon.FLOORSLABINFO
-        Dim info As New gCommon.FLOORSLABINFO
-        If gDefine.m_typeFloorSlabInfo IsNot Nothing Then
-            If nManagementID >= 0 And nManagementID <= UBound(gDefine.m_typeFloorSlabInfo, 1) Then
-                info = gDefine.m_typeFloorSlabInfo(nManagementID, nLoc)
-            End If
-        End If
-        Return info
+        Return gDefine.m_typeFloorSlabInfo(nManagementID, nLoc)
     End Function
 
     ' Numbers are shown and read with a period, as Val and the .ncp file use it.
@@ -245,25 +239,6 @@ Public Class frmFloorSlab
         Return True
     End Function
 
-    ' The slab table is sized from the file's column count (or 200 for a new file). A column
-    ' number beyond it gets a larger table with the existing entries copied over.
-    Private Sub ensureFloorSlabTable(ByVal nManagementID As Integer)
-        Dim nOld As Integer = -1
-        Dim i, n As Integer
-        If gDefine.m_typeFloorSlabInfo IsNot Nothing Then
-            nOld = UBound(gDefine.m_typeFloorSlabInfo, 1)
-        End If
-        If nManagementID <= nOld Then Exit Sub
-
-        Dim newTable(nManagementID, gDefine.FLOOR_MAX) As gCommon.FLOORSLABINFO
-        For i = 0 To nOld
-            For n = 0 To UBound(gDefine.m_typeFloorSlabInfo, 2)
-                newTable(i, n) = gDefine.m_typeFloorSlabInfo(i, n)
-            Next
-        Next
-        gDefine.m_typeFloorSlabInfo = newTable
-    End Sub
-
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim info As gCommon.FLOORSLABINFO = Nothing
         Dim oldInfo As gCommon.FLOORSLABINFO
@@ -293,7 +268,6 @@ Public Class frmFloorSlab
         stored.dL2 = info.dL2
         stored.dLL = info.dLL
 
-        Call ensureFloorSlabTable(g_nManagementID)
         gDefine.m_typeFloorSlabInfo(g_nManagementID, g_nLoc) = stored
 
         ' The current column's copy also gets this dialog's shear values and judgement.
