@@ -20,7 +20,7 @@ Public Class LauncherTests
         Directory.CreateDirectory(dir)
         Dim prog As String = Path.Combine(dir, program)
         File.WriteAllText(prog, "#!/bin/sh" & vbLf & "touch started" & vbLf)
-        Process.Start("chmod", "+x """ & prog & """").WaitForExit()
+        Shell("chmod +x """ & prog & """", AppWinStyle.Hide, True)
         Dim oldDir As String = Environment.CurrentDirectory
         Dim frm As New laucher.frmlaunchMain()
         Try
