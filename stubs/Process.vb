@@ -5,9 +5,11 @@
 ' xdg-utils) with UseShellExecute = False, and a ProcessStartInfo to the framework's Process.Start.
 Namespace Global.System.Diagnostics
     Friend NotInheritable Class Process
-        ' The framework's Process, which this class hides from the code.
-        Private Shared ReadOnly s_miStart As Reflection.MethodInfo = GetType(ProcessStartInfo).Assembly _
-            .GetType("System.Diagnostics.Process").GetMethod("Start", New Type() {GetType(ProcessStartInfo)})
+        ' The framework's Process.Start, which this class hides from the code. A delegate, unlike
+        ' MethodInfo.Invoke, hands on its exceptions unwrapped.
+        Private Shared ReadOnly s_fnStart As Func(Of ProcessStartInfo, Object) = DirectCast([Delegate].CreateDelegate(
+            GetType(Func(Of ProcessStartInfo, Object)), GetType(ProcessStartInfo).Assembly _
+            .GetType("System.Diagnostics.Process").GetMethod("Start", New Type() {GetType(ProcessStartInfo)})), Func(Of ProcessStartInfo, Object))
         Private ReadOnly m_objProcess As Object
 
         Private Sub New(ByVal objProcess As Object)
@@ -21,7 +23,7 @@ Namespace Global.System.Diagnostics
         End Function
 
         Public Shared Function Start(ByVal startInfo As ProcessStartInfo) As Process
-            Dim objProcess As Object = s_miStart.Invoke(Nothing, New Object() {startInfo})
+            Dim objProcess As Object = s_fnStart(startInfo)
             Return If(objProcess Is Nothing, Nothing, New Process(objProcess))
         End Function
     End Class

@@ -18,7 +18,7 @@ Public Class frmlaunchMain
         si.FileName = strApp
         si.Arguments = ""
         si.CreateNoWindow = True
-        si.UseShellExecute = False
+        si.UseShellExecute = True
         si.ErrorDialog = True
         si.ErrorDialogParentHandle = Me.Handle
         si.Verb = "Open"
@@ -28,10 +28,14 @@ Public Class frmlaunchMain
         si.WindowStyle = ProcessWindowStyle.Hidden
         si.WindowStyle = ProcessWindowStyle.Minimized
         si.WindowStyle = ProcessWindowStyle.Maximized
-        Dim ps As Process = Process.Start(si)
         ' The launcher closes only after Process.Start returns; if it throws, this line is skipped
         ' and the form stays open.
-        Me.Close()
+        Try
+            Dim ps As Process = Process.Start(si)
+            Me.Close()
+        Catch ex As System.ComponentModel.Win32Exception
+            ' The shell has already shown its error dialog.
+        End Try
     End Sub
     'アプリ起動_Anchor
     Private Sub btnStartAnc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStartAnc.Click
