@@ -814,10 +814,9 @@ Module StressGraph
             Case Else
                 dLongStep = 1 * dPowerValue
         End Select
-        ' The minor step is rounded to a whole number with Math.Round's round-to-even default. Any
-        ' major step of 2.5 or less therefore gives 0; for example 0.5 gives 0.1, which rounds to
-        ' 0.
-        dSmallStep = Math.Round(dLongStep / 5, 0)
+        ' The minor step is one fifth of the major step, kept unrounded; for example 0.5 gives
+        ' 0.1.
+        dSmallStep = dLongStep / 5
 
     End Sub
 
