@@ -241,6 +241,7 @@ Public Class frmDispKeyPlan
             MRComObject(objBook, True)
             MRComObject(objBooks, True)
             MRComObject(objExcel, True)
+            OldBitmap.Dispose()
         End Try
     End Sub
 
