@@ -21,7 +21,7 @@ Public Class frmKeyLabelList
         ' run before OK.
         For nLoop = 1 To Math.Min(g_nMaxX, DataGridView1.Rows.Count)
             w_snum = DataGridView1(0, nLoop - 1).Value
-            w_sLabel = DataGridView1(1, nLoop - 1).Value
+            w_sLabel = Convert.ToString(DataGridView1(1, nLoop - 1).Value)
 
             ' MarkNo goes in unquoted as a number; quotes in the label are doubled for the SQL
             ' literal.
@@ -32,7 +32,7 @@ Public Class frmKeyLabelList
 
         For nLoop = 1 To Math.Min(g_nMaxY, DataGridView2.Rows.Count)
             w_snum = DataGridView2(0, nLoop - 1).Value
-            w_sLabel = DataGridView2(1, nLoop - 1).Value
+            w_sLabel = Convert.ToString(DataGridView2(1, nLoop - 1).Value)
 
             w_sSQL = "INSERT INTO Tm_KeyplanLabel (Mark, MarkNo, MarkLabel) " & _
                      "VALUES ('Y', " & w_snum & ",'" & w_sLabel.Replace("'", "''") & "')"
