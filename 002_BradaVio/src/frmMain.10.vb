@@ -352,6 +352,7 @@ Partial Public Class frmMain
             intCalcFlg = 0
             dblMAvalue = 0
             dblQAvalue = 0
+            dblResultQMax = 0
             Exit Function
         End If
 
