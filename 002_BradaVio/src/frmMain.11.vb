@@ -342,7 +342,7 @@ Partial Public Class frmMain
             objRow.Cells(7).Value = gDefine.m_pillar.strCalreLinModel
 
             objRow.Cells(8).Value = gDefine.m_strColumnLoc(gDefine.m_pillar.nColumnLoc)
-            objRow.Cells(10).Value = gDefine.m_pillar.strRemarks
+            objRow.Cells(13).Value = gDefine.m_pillar.strRemarks
 
             dgvColumnList.Rows.Add(objRow)
             dgvColumnList.Rows(nRow).Selected = True
