@@ -136,8 +136,12 @@ Partial Public Class frmMain
                 col = Color.White
         End Select
         ' Background, border and text are drawn in that order so the text is not covered.
-        e.Graphics.FillRectangle(New SolidBrush(e.CellStyle.BackColor), rect)
-        e.Graphics.DrawRectangle(New Pen(objDGV.GridColor), rect)
+        Using br As New SolidBrush(e.CellStyle.BackColor)
+            e.Graphics.FillRectangle(br, rect)
+        End Using
+        Using pn As New Pen(objDGV.GridColor)
+            e.Graphics.DrawRectangle(pn, rect)
+        End Using
         TextRenderer.DrawText(e.Graphics, strCelString, e.CellStyle.Font, rect, col, TextFormatFlags.VerticalCenter + TextFormatFlags.HorizontalCenter)
     End Sub
 
