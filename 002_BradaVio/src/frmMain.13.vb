@@ -173,8 +173,8 @@ Partial Public Class frmMain
 
         '強度結果をDBにアップデート
         If m_nCalcEntryLevel < 3 Then
-            Return False
-        End If
+            bReturn = False
+        Else
 
         '==================================================
         '柱＆アンカー
@@ -212,6 +212,7 @@ Partial Public Class frmMain
         updateDBPillarByID(nManagementID, 5)
         updateDBPillarByID(nManagementID, 7)
         changeColumnListPillarResultID(nManagementID)
+        End If
 
         If bShowImage Then
 
@@ -233,7 +234,9 @@ Partial Public Class frmMain
         End If
 
         ' Raised to 3 only after a full calculation has finished.
-        setCalcEntryLevel(3)
+        If bReturn Then
+            setCalcEntryLevel(3)
+        End If
         Return bReturn
 
     End Function
