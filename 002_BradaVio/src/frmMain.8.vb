@@ -342,7 +342,7 @@ Partial Public Class frmMain
 
         ' Closing the writer flushes the buffered text to the file.
         sWriter.Close()
-        Exit Function
+        Return True
 
 Err_write:        '
         Return False
