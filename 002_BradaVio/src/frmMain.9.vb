@@ -73,6 +73,7 @@ Partial Public Class frmMain
                 dgvColumnList.Item(4, r).Value = getKeyPlanLabel("Y", dgvColumnList.Item(3, r).Value)
             Next
         End If
+        frmWin.Dispose()
     End Sub
 
     Private Sub mnuViewKigouList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewKigouList.Click
@@ -463,8 +464,8 @@ Partial Public Class frmMain
             End If
 
             glPen1.Dispose()
-            glCanvas.Dispose()
         End If
+        glCanvas.Dispose()
     End Sub
 
     ''' <summary>
