@@ -69,6 +69,7 @@ Partial Public Class frmPrint
                 '印刷対象ページが無くなったら、次の柱脚図「PrintPage」イベントを発生させる
                 If getNextPrintPage(g_nCurrentColumnPage) < 0 Then
                     e.HasMorePages = False '印刷終了
+                    g_nCurrentColumnPage = -1
                 Else
                     e.HasMorePages = True '次ページ印刷対象あり
                 End If
@@ -96,7 +97,7 @@ Partial Public Class frmPrint
                 '次ページ印刷対象なし
                 e.HasMorePages = False
                 ' Both print buttons reset this to 1 before the next job.
-                g_nColumnListPage = -1
+                g_nColumnListPage = 1
             End If
         Else
             '次の柱脚図ページを印刷
