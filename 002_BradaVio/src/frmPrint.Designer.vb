@@ -83,7 +83,7 @@ Partial Class frmPrint
         Me.Panel1.BackColor = System.Drawing.SystemColors.ControlDark
         Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.Panel1.Controls.Add(Me.picPrint)
-        Me.Panel1.Location = New System.Drawing.Point(13, PR_LISTMAX)
+        Me.Panel1.Location = New System.Drawing.Point(13, 49)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(395, 493)
         Me.Panel1.TabIndex = 2
