@@ -190,8 +190,8 @@ Public Class frmSelectBaseBeam
         cmbBaseStir.Visible = bEnable
         cmbBaseStirMaterial.Visible = bEnable
         cmbStirPitch.Visible = bEnable
-        cmbBaseMain.Visible = bEnable
-        cmbBaseMainMaterial.Visible = bEnable
+        cmbBaseMain.Visible = True
+        cmbBaseMainMaterial.Visible = True
 
     End Sub
 
