@@ -726,11 +726,11 @@ Public Class frmSelectCalreLin
             Else
                 Call setComboItemText(cmbCalreLinModelEx, strDefault)
             End If
-
-            ' Called directly because callers often hold g_bEventAccept False, so the selection
-            ' above does not show the details by itself.
-            Call showCalreLinFormData()
         End If
+
+        ' Called directly because callers often hold g_bEventAccept False, so the selection
+        ' above does not show the details by itself.
+        Call showCalreLinFormData()
 
     End Sub
 
