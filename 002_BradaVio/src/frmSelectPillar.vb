@@ -33,12 +33,15 @@ Public Class frmSelectPillar
 
     Private booInitflg As Boolean
 
+    Private g_bValueSet As Boolean
+
 
     ''' <summary>
     ''' Stops at the first empty field with a message and stores nothing. Only when every field is
     ''' filled are the values copied into gDefine.m_pillar and gDefine.m_Env.
     ''' </summary>
     Private Sub setDialogValue()
+        g_bValueSet = False
         If cmbReinforcementRadius.Text = "" Then
             MsgBox("立上筋径を入力してください。", MsgBoxStyle.Exclamation)
             cmbReinforcementRadius.Focus()
@@ -138,6 +141,7 @@ Public Class frmSelectPillar
         gDefine.m_pillar.nHookNum = Val(txtHookNum.Text)
         gDefine.m_pillar.nHookNumAll = Val(txtHookNumAll.Text)
         gDefine.m_pillar.nCaseHandbook = g_nCaseHandbook
+        g_bValueSet = True
 
     End Sub
 
@@ -217,10 +221,11 @@ Public Class frmSelectPillar
         End If
 
         '寸法の決定
-        m_bResult = True
         ' Values reach gDefine only here and in reCalcPillarInfo; Cancel stores nothing.
         drawColumn()
         setDialogValue()
+        If Not g_bValueSet Then Exit Sub
+        m_bResult = True
         Me.Close()
 
     End Sub
