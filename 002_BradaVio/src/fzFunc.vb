@@ -53,9 +53,9 @@ Public Class fzFunc
         Dim dTmp As Double
 
         If dVal > 0 Then
-            dTmp = (dVal * 100000 + 0.5) / 100000
+            dTmp = Int(dVal * 100000 + 0.5) / 100000
         Else
-            dTmp = (dVal * 100000 + 0.5) / 100000
+            dTmp = Fix(dVal * 100000 - 0.5) / 100000
         End If
         cGosa = dTmp
     End Function
@@ -456,8 +456,8 @@ Public Class fzFunc
                          ByVal x2 As Double, ByVal y2 As Double, ByVal a2 As Double, _
                          ByRef cx As Double, ByRef cy As Double) As Boolean
 
-        ' Each line passes through its point at the given angle in degrees. Returns False only
-        ' when both lines are vertical. Example: (0,0) at 45 and (2,0) at 135 meet near (1,1); the
+        ' Each line passes through its point at the given angle in degrees. Returns False when
+        ' the lines are parallel. Example: (0,0) at 45 and (2,0) at 135 meet near (1,1); the
         ' result is approximate because tan gives only about ±1.
         Dim ecode As Boolean
 
@@ -501,8 +501,8 @@ Public Class fzFunc
 
         '        1と2が平行かを確認
 
-        If ka = kb Then
-            GetIntersectionAngle = True
+        If ecode = False And ka = kb Then
+            GetIntersectionAngle = False
             Exit Function
             '１と２の直線が平行
         End If
