@@ -356,6 +356,7 @@ Public Class fzGraph
             m_dLastdevY = devY
 
         End If
+        g.Dispose()
 
     End Sub
 
@@ -472,6 +473,7 @@ Public Class fzGraph
         nPen = getPen(nColor, nLType, sLWidth)
         nPen.EndCap = Drawing2D.LineCap.Round
         e.Graphics.DrawLine(nPen, sx1, sy1, sx2, sy2)
+        nPen.Dispose()
 
     End Sub
 
@@ -605,6 +607,7 @@ Public Class fzGraph
             '$		 線幅 = スケール * 2.85(ポイント)
             nFont = New Font(strFont, dHtPrint)          '2004/1/28
             e.Graphics.DrawString(strMoji, nFont, nBrush, 0, -dHeight)
+            nFont.Dispose()
         End If
 
         nBrush.Dispose()
@@ -656,6 +659,7 @@ Public Class fzGraph
             Dim lHeight As Double = dHeight * 72 / 25.4
             nFont = New Font(strFont, lHeight)
             g.DrawString(strMoji, nFont, nBrush, 0, 0)
+            nFont.Dispose()
 
         End If
 
@@ -771,6 +775,7 @@ Public Class fzGraph
         nPen = getPen(nColor, nLType, sLWidth)
         nPen.EndCap = Drawing2D.LineCap.Round
         e.Graphics.DrawArc(nPen, x, y, sx, sy, sa, ea)
+        nPen.Dispose()
 
     End Sub
 
@@ -952,7 +957,7 @@ Public Class fzGraph
         Dim nn As Integer
         nn = m_Gin(nPoly).nn
 
-        For k = 1 To nn
+        For k = 1 To nn - 1
             nCount = nPoly + k
             nID = m_Gin(nCount).ID
             Select Case nID
@@ -1283,7 +1288,7 @@ Public Class fzGraph
         y2 = aPoint(0).y
         nLType = g_nLType
 
-        If bGirder And (nCount - 1) Mod 2 = 2 Then nLType = 99
+        If bGirder And (nCount - 1) Mod 2 = 1 Then nLType = 99
 
         adddata(OBJ_LINE, 1, g_nLayer, g_nColor, nLType, g_sWidth, x1, y1, x2, y2, 0, 0, 0)
 
@@ -1423,6 +1428,7 @@ Public Class fzGraph
 
         ' pixel per mm
         dp = g.DpiY
+        g.Dispose()
         dm = dp / 25.4
         dPtoM = dm
     End Function
@@ -1501,6 +1507,7 @@ Public Class fzGraph
         For i = 0 To m_dend - 1
 
             If m_Gin(i).ID = DEND Then Exit For
+            If m_Gin(i).ID = OBJ_POLY Then Continue For
 
             If MinX > m_Gin(i).x1 Then MinX = m_Gin(i).x1
             If MaxX < m_Gin(i).x1 Then MaxX = m_Gin(i).x1
@@ -1722,13 +1729,13 @@ Public Class fzGraph
         sx = m_dLogWidth / 8
         Select Case nDir
             Case PANUP
-                DoPan(obj, centerX, centerY + sx)
+                DoPan(obj, centerX, centerY + sy)
             Case PANDOWN
-                DoPan(obj, centerX, centerY - sx)
+                DoPan(obj, centerX, centerY - sy)
             Case PANRIGHT
-                DoPan(obj, centerX + sy, centerY)
+                DoPan(obj, centerX + sx, centerY)
             Case PANLEFT
-                DoPan(obj, centerX - sy, centerY)
+                DoPan(obj, centerX - sx, centerY)
         End Select
 
     End Sub
@@ -2366,7 +2373,6 @@ Public Class fzGraph
                     r = m_Gin(counter).dR
                     cr = r / 1000
                     umenseki = umenseki + (Math.PI * cr * cr)
-                    num = num + 1
                 End If
 
                 If m_Gin(counter).ID = OBJ_LINE Then
