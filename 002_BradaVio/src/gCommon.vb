@@ -516,6 +516,7 @@ Module gCommon
         myPen.DashStyle = CType(pPen.penStyle, Drawing.Drawing2D.DashStyle)
         gxPic.DrawArc(myPen, cx, cy, nR, nR, 0, 360)
         gxPic.Dispose()
+        myPen.Dispose()
     End Sub
     ''' <summary>
     ''' Packs red into bits 16–23, green into 8–15 and blue into 0–7. (255, 128, 0) gives 16711680 +
