@@ -1066,19 +1066,19 @@ Module gPillarLine
             '-------------------------------------------------------
             ' 縦方向の設定
             '-------------------------------------------------------
-            dwNBK2 = -dNK_max * dCount1
+            dwNBK2 = dNK_max * dCount1
 
-            ' Closing segment toward (0, −dNK_max × dCount1).
+            ' Closing segment toward (0, dNK_max × dCount1).
             dLineY1 = dwNBK1Temp
             dLineY2 = dwNBK2
             dLineX1 = dwMBK1Temp
             dLineX2 = 0
 
             Call calcPlotPline(arrLoc, dLineX2, dLineY2, dLineX1, dLineY1, CInt(dCount1))
-            If (dwCancelY < Math.Abs(dLineY1)) And _
-                    (dwCancelY < Math.Abs(dLineY2)) Then
-                If (sngXMax < Math.Abs(dLineX1)) And _
-                    (sngXMax < Math.Abs(dLineX2)) Then
+            If (dwCancelY > Math.Abs(dLineY1)) And _
+                    (dwCancelY > Math.Abs(dLineY2)) Then
+                If (sngXMax > Math.Abs(dLineX1)) And _
+                    (sngXMax > Math.Abs(dLineX2)) Then
                     If bShowImage Then
                         Call setGLineType(objGin, -1, -1.0F, getIntFromColor(frmMain.pnlUltimateKColor.BackColor))
                         DrawGLine(objGin, objPic, dLineX1, dLineY1, dLineX2, dLineY2, penGraph)
