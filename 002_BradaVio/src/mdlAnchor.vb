@@ -447,7 +447,7 @@ Module mdlAnchor
             g_strMainMaterial = m_pillar.strReinforcementMaterial
         End If
         ' Skips the "SD" prefix. "SD345" gives 34.5.
-        g_dFSD = Val(g_strMainMaterial.Substring(2)) / 10
+        g_dFSD = Val(Mid(g_strMainMaterial, 3)) / 10
         g_dAT = m_htReinCrossSec(g_strReinMain)
 
         g_dPSI = m_htCircumference(g_strReinMain)
