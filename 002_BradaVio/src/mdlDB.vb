@@ -142,7 +142,7 @@ Module mdlDB
 
         Catch e As Exception
             MessageBox.Show("execSQLReader SQL文【 " + strSQL + " 】処理でエラーが発生しました。" + vbCrLf + e.Message, "確認")
-            execSQLReader = cmd.ExecuteReader()
+            execSQLReader = Nothing
         End Try
     End Function
 #End Region
