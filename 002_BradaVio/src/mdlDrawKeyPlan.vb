@@ -465,8 +465,13 @@ Module mdlDrawKeyPlan
 
         End If
 
-        ' Fits the drawing to the view at 0.9 scale after everything is added.
-        moveHome(0.9)
+        ' When bHome is set, fits the drawing to the view at 0.9 scale after everything is added;
+        ' otherwise redraws in the current view.
+        If bHome Then
+            moveHome(0.9)
+        Else
+            Redraw()
+        End If
 
 
     End Sub
