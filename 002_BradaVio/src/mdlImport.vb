@@ -263,7 +263,11 @@ Module mdlImport
 					strColumnMark = strBPANYname
 				Else
 					If strT <> "" Then
-						strColumnMark = strT
+						If strT.IndexOf(",") >= 0 Then
+							strColumnMark = "(名称なし)"
+						Else
+							strColumnMark = strT
+						End If
 					Else
 						strColumnMark = nMarkNo.ToString
 					End If
@@ -700,7 +704,7 @@ L0: End Function
 	''' Sets the base model from BPNAME after narrowing full-width characters (locale 1041).
 	''' nCngNCName is shared across columns: 0 means not asked yet, 1 rewrites a leading K2 or M2 to
 	''' PK or PM, and 2 keeps the name. The dialog is shown at most once per import. Example:
-	''' "K2-20" becomes "PK-20". While the value is 0 or 1, the name needs at least two characters.
+	''' "K2-20" becomes "PK-20". A name shorter than two characters is kept as it is.
 	''' </summary>
 	Public Function getBPNAME( _
 				 ByVal strTitle As String, _
@@ -731,7 +735,7 @@ L0: End Function
 		strTemp = StrConv(strTemp, VbStrConv.Narrow, 1041)
 
 		If nCngNCName = 0 _
-				AndAlso (strTemp.Substring(0, 2) = "K2" Or strTemp.Substring(0, 2) = "M2") Then
+				AndAlso (Left(strTemp, 2) = "K2" Or Left(strTemp, 2) = "M2") Then
 			frmConvMessage.Text = frmMain.Text
 			frmConvMessage.ShowDialog()
 			If frmConvMessage.bResult = True Then
@@ -742,10 +746,10 @@ L0: End Function
 		End If
 
 		If nCngNCName = 1 Then
-			If strTemp.Substring(0, 2) = "K2" Then
+			If Left(strTemp, 2) = "K2" Then
 				strTemp = "PK" & strTemp.Substring(2)
 			End If
-			If strTemp.Substring(0, 2) = "M2" Then
+			If Left(strTemp, 2) = "M2" Then
 				strTemp = "PM" & strTemp.Substring(2)
 			End If
 		End If
