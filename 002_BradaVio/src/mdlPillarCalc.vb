@@ -14,8 +14,7 @@ Module mdlPillarCalc
             ByRef intCalcFlg As Integer, ByRef dblMAvalue As Double, _
             ByRef dblQAvalue As Double, _
             ByVal dblMUvalue As Double, ByVal dblQUvalue As Double) As Boolean
-        ' A runtime error logs the error and returns whatever return value was last set, which is
-        ' True after the hybrid check.
+        ' A runtime error logs the error and returns False.
         On Error GoTo ErrorHandler
         '-----------------------------------------------
         '   　機能：柱脚の柱断面検定（曲げ・せん断）
@@ -130,8 +129,8 @@ Module mdlPillarCalc
                 Exit Function
             End If
         End If
-        ' From here on every early exit reports True. Only the hoop ratio check below, or an exit
-        ' before this line, returns False.
+        ' From here on every early exit reports True. Only the hoop ratio check below, a runtime
+        ' error, or an exit before this line, returns False.
         calcPillarStressMomentQValue = True
 
         nYoung = gDefine.m_Env.nYoungValue
@@ -761,5 +760,6 @@ L02:
 ErrorHandler:
         Call gCommon.subSaveErrorToFile("fncRCCalc()")
         On Error Resume Next
+        calcPillarStressMomentQValue = False
     End Function
 End Module
