@@ -106,9 +106,9 @@ Public Class frmEnvironment
     '戻り値：なし
     '==========================================================
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' Val returns 0 for text with no leading number, so an empty or non-numeric x field is
-        ' rejected and the dialog stays open.
-        If Val(txtGammaX.Text) < 1 Then
+        ' Val returns 0 for text with no leading number, so an empty or non-numeric x or y field
+        ' is rejected and the dialog stays open.
+        If Val(txtGammaX.Text) < 1 Or Val(txtGammaY.Text) < 1 Then
             MsgBox("γ値は1以上を設定して下さい。", MsgBoxStyle.Exclamation, "注意")
             Exit Sub
         End If
