@@ -155,6 +155,32 @@ Public Class ColumnJobTests
     End Sub
 
     <Fact>
+    Public Sub ColumnInfoStaysOpenOnAnEmptyField()
+        Dim frm = Red()
+        Dim dialog As Form = Nothing
+        Dim stillOpen As Boolean = False
+        Dim said = Press(frm, "btnColumn_Click", Sub(f)
+                                                    If dialog Is Nothing Then
+                                                        dialog = f
+                                                        FillPillar(f)
+                                                        DirectCast(MainStart.Member(f, "cmbFootingbeamRadius"), ComboBox).Text = ""
+                                                    Else
+                                                        Dialogs.Pressing("OK")(f)
+                                                        ' Looks once the OK click has been handled.
+                                                        Dim t As New Timer With {.Interval = 300, .Enabled = True}
+                                                        AddHandler t.Tick, Sub()
+                                                                               t.Dispose()
+                                                                               stillOpen = dialog.Visible
+                                                                               Dialogs.Click(dialog, "キャンセル")
+                                                                           End Sub
+                                                    End If
+                                                End Sub)
+        Assert.True(said.Count > 1, String.Join(vbLf, said))
+        Assert.Contains("基礎梁主筋径を入力してください。", said(1))
+        Assert.True(stillOpen, "the dialog closed")
+    End Sub
+
+    <Fact>
     Public Sub CommonSettingsStoreGammaAndFc()
         Dim frm = Red()
         Press(frm, "btnEnvironment_Click", Sub(f)
@@ -198,6 +224,16 @@ Public Class ColumnJobTests
         Assert.Equal("NG", frm.dgvCalreLinGraphList(10, 3).Value)
         Assert.Equal("NG", frm.dgvColumnList(10, RowOf(frm.dgvColumnList, 1)).Value)
         Assert.Equal("NG", Db(frm, "SELECT NCResult FROM Tm_PillarList WHERE ManagementID = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub AxialForceAboveTheLimitLeavesNoShearCapacity()
+        Dim frm = Red()
+        ' A short-term axial force above the case limit skips the row's check, so it shows no
+        ' capacity, not the one of the row before.
+        EditStress(frm, 3, 6, "99999")
+        Assert.Equal("-", frm.dgvCalreLinGraphList(5, 6).Value)
+        Assert.Equal("0.00", frm.dgvCalreLinGraphList(7, 6).Value)
     End Sub
 
     <Fact>

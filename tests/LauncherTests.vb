@@ -23,4 +23,18 @@ Public Class LauncherTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub StartButtonKeepsTheLauncherOpenWhenItsProgramIsMissing()
+        Dim frm As New laucher.frmlaunchMain()
+        Dim oldDir As String = Environment.CurrentDirectory
+        Try
+            Environment.CurrentDirectory = IO.Path.GetTempPath()
+            MainStart.Run(frm, "btnStartP_Anc_Click", frm, EventArgs.Empty)
+            Assert.False(frm.IsDisposed, "the launcher closed")
+        Finally
+            Environment.CurrentDirectory = oldDir
+            frm.Dispose()
+        End Try
+    End Sub
+
 End Class

@@ -50,6 +50,15 @@ Public Class OutputJobTests
             Assert.Equal(If(CStr(row.Cells(1).Value) = "2", "X二", "X1"), row.Cells(2).Value)
             Assert.Equal(If(CStr(row.Cells(3).Value) = "2", "Y'2", "Y1"), row.Cells(4).Value)
         Next
+        ' A label cleared in the grid is stored empty, and the others stay.
+        Dialogs.Answering(Sub() frm.mnuViewKigouList.PerformClick(),
+                          Sub(f)
+                              Dim labels As BraneLor_RC.frmKeyLabelList = f
+                              labels.DataGridView1(1, 1).Value = DBNull.Value
+                              labels.btnOK.PerformClick()
+                          End Sub)
+        Assert.Equal("", BraneLor_RC.gCommon.getKeyPlanLabel("X", "2"))
+        Assert.Equal("X1", BraneLor_RC.gCommon.getKeyPlanLabel("X", "1"))
     End Sub
 
     ''' <summary>
