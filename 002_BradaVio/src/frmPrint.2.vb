@@ -78,7 +78,7 @@ Partial Public Class frmPrint
         ElseIf g_nDispKind = 1 Then  '柱リスト
             ' 45 rows per list page, e.g. 90 rows give Int(89/45)+1 = 2 pages and 91 give 3. With
             ' 0 rows Int floors -1/45 to -1, so there are 0 pages and the next line exits.
-            Dim nLastPage As Integer = Int((g_nListRow - 1) / 45) + 1
+            Dim nLastPage As Integer = Int((g_nListRow - 1) / PR_LISTMAX) + 1
             If g_nColumnListPage > nLastPage Then Exit Sub
             '印刷ページ番号(Boxに表示)設定
             txtPrintPage.Text = g_nColumnListPage.ToString()
