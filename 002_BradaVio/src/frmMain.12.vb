@@ -268,7 +268,7 @@ Partial Public Class frmMain
         txtPillarModel.Text = ""
         txtCalreLinModel.Text = ""
         txtPillarMaterial.Text = ""
-        picBraneLorlan.Image = Nothing
+        picCalreLinModel.Image = Nothing
         txtDValue.Text = ""
         txtd1Value.Text = ""
         txtd2Value.Text = ""

@@ -243,9 +243,9 @@ Partial Public Class frmMain
 
     Private Sub showCalreLinImage()
 
-        picBraneLorlan.Image = Nothing
+        picCalreLinModel.Image = Nothing
 
-        picBraneLorlan.Image = getBraneLorlanImage(m_pNCModel.nBaseNumber, m_pNCModel.nNCType)
+        picCalreLinModel.Image = getCalreLinModelImage(m_pNCModel.nBaseNumber, m_pNCModel.nNCType)
 
     End Sub
 

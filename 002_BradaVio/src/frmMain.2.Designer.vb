@@ -35,7 +35,7 @@ Partial Class frmMain
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Label12 As System.Windows.Forms.Label
-    Friend WithEvents picBraneLorlan As System.Windows.Forms.PictureBox
+    Friend WithEvents picCalreLinModel As System.Windows.Forms.PictureBox
     Friend WithEvents txtCalreLinModel As System.Windows.Forms.TextBox
     Friend WithEvents txtPillarModel As System.Windows.Forms.TextBox
     Friend WithEvents Label5 As System.Windows.Forms.Label

@@ -86,7 +86,7 @@ Partial Class frmMain
         Me.Label14 = New System.Windows.Forms.Label
         Me.Label13 = New System.Windows.Forms.Label
         Me.Label12 = New System.Windows.Forms.Label
-        Me.picBraneLorlan = New System.Windows.Forms.PictureBox
+        Me.picCalreLinModel = New System.Windows.Forms.PictureBox
         Me.txtCalreLinModel = New System.Windows.Forms.TextBox
         Me.txtPillarModel = New System.Windows.Forms.TextBox
         Me.Label5 = New System.Windows.Forms.Label
@@ -301,7 +301,7 @@ Partial Class frmMain
         Me.spc_BelowTab1L.Panel1.SuspendLayout()
         Me.spc_BelowTab1L.Panel2.SuspendLayout()
         Me.spc_BelowTab1L.SuspendLayout()
-        CType(Me.picBraneLorlan, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picCalreLinModel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.spc_BelowTab1R.Panel1.SuspendLayout()
         Me.spc_BelowTab1R.Panel2.SuspendLayout()
         Me.spc_BelowTab1R.SuspendLayout()
@@ -749,7 +749,7 @@ Partial Class frmMain
         Me.spc_BelowTab1L.Panel1.Controls.Add(Me.Label14)
         Me.spc_BelowTab1L.Panel1.Controls.Add(Me.Label13)
         Me.spc_BelowTab1L.Panel1.Controls.Add(Me.Label12)
-        Me.spc_BelowTab1L.Panel1.Controls.Add(Me.picBraneLorlan)
+        Me.spc_BelowTab1L.Panel1.Controls.Add(Me.picCalreLinModel)
         Me.spc_BelowTab1L.Panel1.Controls.Add(Me.txtCalreLinModel)
         Me.spc_BelowTab1L.Panel1.Controls.Add(Me.txtPillarModel)
         Me.spc_BelowTab1L.Panel1.Controls.Add(Me.Label5)
@@ -926,18 +926,18 @@ Partial Class frmMain
         Me.Label12.TabIndex = 28
         Me.Label12.Text = "D:"
         '
-        'picBraneLorlan
+        'picCalreLinModel
         '
-        Me.picBraneLorlan.AccessibleRole = System.Windows.Forms.AccessibleRole.None
-        Me.picBraneLorlan.BackColor = System.Drawing.Color.White
-        Me.picBraneLorlan.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.picBraneLorlan.InitialImage = Nothing
-        Me.picBraneLorlan.Location = New System.Drawing.Point(84, 104)
-        Me.picBraneLorlan.Name = "picBraneLorlan"
-        Me.picBraneLorlan.Size = New System.Drawing.Size(120, 120)
-        Me.picBraneLorlan.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
-        Me.picBraneLorlan.TabIndex = 27
-        Me.picBraneLorlan.TabStop = False
+        Me.picCalreLinModel.AccessibleRole = System.Windows.Forms.AccessibleRole.None
+        Me.picCalreLinModel.BackColor = System.Drawing.Color.White
+        Me.picCalreLinModel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.picCalreLinModel.InitialImage = Nothing
+        Me.picCalreLinModel.Location = New System.Drawing.Point(84, 104)
+        Me.picCalreLinModel.Name = "picCalreLinModel"
+        Me.picCalreLinModel.Size = New System.Drawing.Size(120, 120)
+        Me.picCalreLinModel.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.picCalreLinModel.TabIndex = 27
+        Me.picCalreLinModel.TabStop = False
         '
         'txtCalreLinModel
         '
@@ -3174,7 +3174,7 @@ Partial Class frmMain
         Me.spc_BelowTab1L.Panel1.PerformLayout()
         Me.spc_BelowTab1L.Panel2.ResumeLayout(False)
         Me.spc_BelowTab1L.ResumeLayout(False)
-        CType(Me.picBraneLorlan, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picCalreLinModel, System.ComponentModel.ISupportInitialize).EndInit()
         Me.spc_BelowTab1R.Panel1.ResumeLayout(False)
         Me.spc_BelowTab1R.Panel1.PerformLayout()
         Me.spc_BelowTab1R.Panel2.ResumeLayout(False)

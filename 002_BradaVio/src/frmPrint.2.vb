@@ -32,11 +32,11 @@ Partial Public Class frmPrint
         End If
     End Function
 
-    Private Sub calcColumnPrintPage(ByVal nBraneLorage As Integer)
+    Private Sub calcColumnPrintPage(ByVal nPage As Integer)
 
         ' The page index doubles as the grid row; column 0 of that row holds the management ID
         ' that is recalculated before drawing.
-        g_nManagementID = frmMain.dgvColumnList(0, nBraneLorage).Value
+        g_nManagementID = frmMain.dgvColumnList(0, nPage).Value
         frmMain.CalculateOneColumn(g_nManagementID, False)
 
     End Sub

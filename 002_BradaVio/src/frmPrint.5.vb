@@ -427,7 +427,7 @@ Partial Public Class frmPrint
         PRaddText(30, cdLine, gDefine.m_pillar.strColumnGroup, cTextPitch10, CENTER_RIGHT) '③　コントロールシート「ｸﾞﾙｰﾌﾟ」セル(ｶｽﾀﾑｵｰﾀﾞｰ対応(「壁式RC鉄骨造の柱型部」等が入る。 
         PRaddLine(ZERO, cdLine, m_dPrRight / 2#, cdLine, cBlack, 0.3, 100)
         ' ベースの画像　セルCC100 
-        PRaddImage(90, cdLine, 25, 25, getBraneLorlanImage(gDefine.m_pNCModel.nBaseNumber, gDefine.m_pNCModel.nNCType))
+        PRaddImage(90, cdLine, 25, 25, getCalreLinModelImage(gDefine.m_pNCModel.nBaseNumber, gDefine.m_pNCModel.nNCType))
         PRaddText(130, cdLine, "D :", cTextPitch10, CENTER_RIGHT)
         PRaddText(150, cdLine, gDefine.m_pNCModel.strDValue, cTextPitch12, CENTER_RIGHT)
         PRaddLine(120, cdLine, m_dPrRight, cdLine, cBlack, 0.3, 100)

@@ -414,7 +414,7 @@ Partial Public Class frmPrint
         Call PRaddImage(100, yy, 80, 40, My.Resources.slbEX02)
 
         yy = yy + rfh * 1
-        Call PRaddImage(0, yy, 25, 25, getBraneLorlanImage(m_pNCModel.nBaseNumber, m_pNCModel.nNCType))
+        Call PRaddImage(0, yy, 25, 25, getCalreLinModelImage(m_pNCModel.nBaseNumber, m_pNCModel.nNCType))
 
 
         yy = yy + rfh * 10

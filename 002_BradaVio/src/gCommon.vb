@@ -1235,7 +1235,7 @@ Module gCommon
     ''' Type 1 has images for 4, 8 and 12 bolts; type 2 only for 4 and 8. Any other pair returns
     ''' Nothing.
     ''' </summary>
-    Public Function getBraneLorlanImage(ByVal nBaseNumber As Integer, ByVal nNCType As Integer) As Image
+    Public Function getCalreLinModelImage(ByVal nBaseNumber As Integer, ByVal nNCType As Integer) As Image
         Dim img As Image = Nothing
         If nNCType = 1 Then
             Select Case nBaseNumber
@@ -1254,7 +1254,7 @@ Module gCommon
                     img = My.Resources.Resources.ncp_8r
             End Select
         End If
-        getBraneLorlanImage = img
+        getCalreLinModelImage = img
     End Function
     ''' <summary>
     ''' Every value other than 4 returns the 8-bolt image.
@@ -2616,7 +2616,7 @@ Module gCommon
             m_pNCModel.dTm1 = getDtDouble(dt, "tm1") * 10.0#
             m_pNCModel.nBaseNumber = getDtInteger(dt, "CalreLinNumber")
             ' nNCType 1 means the classification is exactly "角形鋼管"; every other text gives 2.
-            ' getBraneLorlanImage uses the same codes.
+            ' getCalreLinModelImage uses the same codes.
             m_pNCModel.nNCType = IIf(getDtString(dt, "PillarClassification") = "角形鋼管", 1, 2)
             m_pNCModel.dValueF_mm = 490.0# ' 規準にはない場合でも値が必要なのでとりあえずセット
             m_pNCModel.dCoverConcrete = 50.0#
