@@ -121,7 +121,7 @@ Partial Public Class frmPrint
         Call drawCurrentPage()
     End Sub
 
-    Private Sub frmDispKeyPlan_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmPrint_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         moveHome()
     End Sub
 

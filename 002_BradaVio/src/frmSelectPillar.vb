@@ -762,7 +762,7 @@ Public Class frmSelectPillar
         drawColumn()
     End Sub
 
-    Private Sub frmSelectColumn_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmSelectPillar_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' Draws only on the first activation; g_bActive is reset in Load.
         If Not g_bActive Then
             drawColumn()
@@ -968,7 +968,7 @@ Public Class frmSelectPillar
 
     End Sub
 
-    Private Sub frmSelectColumn_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectPillar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         g_bActive = False
 
