@@ -1,9 +1,9 @@
 /*
  * ini.c - stand-in for the two KERNEL32.DLL ini-file calls that
- * 002_BradaVio/src/gCommon.vb declares (GetPrivateProfileStringA and
+ * BradaVio/src/gCommon.vb declares (GetPrivateProfileStringA and
  * WritePrivateProfileStringA), for running the program under Mono on Linux.
  * Mono loads this library in place of KERNEL32.DLL through the <dllmap> in
- * the program's .config (002_BradaVio/src/App.config); stubs/stubs.targets
+ * the program's .config (BradaVio/src/App.config); stubs/stubs.targets
  * builds it with gcc after the program is built.
  *
  * Only what the callers use: section, key and value are given, the path is a
