@@ -43,6 +43,17 @@ Public Class FileJobTests
         Assert.True(Dirty(frm))
     End Sub
 
+    <Fact>
+    Public Sub ImportSkipsAColumnWhoseSizeLacksY()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "size-" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim bytes As Text.Encoding = Text.Encoding.GetEncoding(28591)
+        IO.File.WriteAllText(file, IO.File.ReadAllText(FileJobs.DataFile("sample.csv"), bytes).Replace("CSIZE,B,400,400,16,16", "CSIZE,B,400,,16,16"), bytes)
+        Dim frm As Form = Main("red")
+        Dim said As List(Of String) = FileJobs.Imported(frm, file)
+        Assert.Contains("2/3(全柱脚情報)の情報を変換しました。", said.Last())
+        Assert.Equal(2, FileJobs.ColumnList(frm).Count)
+    End Sub
+
     <Theory, InlineData("red"), InlineData("blue")>
     Public Sub ImportStressesOnlyReplacesTheStresses(program As String)
         Dim frm As Form = Main(program)

@@ -602,7 +602,8 @@ L0: End Function
 						dblSizeY = Val(strT)
 					End If
 					strTemp = strU
-					' The thickness is read only for square sections, where x equals y.
+					' The thickness is read only for square sections, where x equals y, so any other
+					' section fails the check below.
 					If dblSizeX = dblSizeY Then
 						If g_strPillarType = "B" Then
 							'鋼管の厚さを取得
@@ -623,6 +624,7 @@ L0: End Function
 								dblSizeA = CDbl(strT)
 							End If
 						End If
+					End If
 
 						'既にexe2柱脚ラインに同じ柱幅で設定されている場合に登録
 						If dblSizeA > 0 And dblSizeX > 0 And dblSizeY > 0 Then
@@ -638,7 +640,6 @@ L0: End Function
 
 							bResult = False
 						End If
-					End If
 
 				Case "P"
 
