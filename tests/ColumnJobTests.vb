@@ -288,6 +288,9 @@ Public Class ColumnJobTests
         Assert.Equal(3, BraneLor_RC.gCommon.m_nCalcEntryLevel)
         Assert.True(CLng(MainStart.Member(frm.ginPillar, "m_dend")) > 0, String.Join(vbLf, said))
         Assert.Contains(frm.dgvColumnList(11, RowOf(frm.dgvColumnList, 1)).Value, {"OK", "NG"})
+        ' The key plan's table names the load case of each maximum, e.g. 長期L(X方向).
+        Assert.EndsWith("方向)", BraneLor_RC.gDefine.m_strAllStrengthKeyPlanRC(1, 4))
+        Assert.EndsWith("方向)", BraneLor_RC.gDefine.m_strAllStrengthKeyPlanRC(1, 7))
         ' The pillar graph's recalculation button draws it again.
         frm.subGraphClear(frm.ginPillar, frm.picPillarGraph)
         Assert.Equal(0L, CLng(MainStart.Member(frm.ginPillar, "m_dend")))

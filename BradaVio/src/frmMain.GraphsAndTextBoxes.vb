@@ -685,6 +685,8 @@ Partial Public Class frmMain
         ' Rows 0 to 13 are scanned. An "NG" or "不可" anywhere in entry 7 fails the pillar, and in
         ' entry 8 fails the NC base.
         For i As Integer = 0 To 13
+            ' The case title, as the NC base key plan builds it: the rows are the same load cases.
+            strOneColumnPillarGraphList(i) = dgvCalreLinGraphList.Item(2, i + 3).Value & "(" & IIf(i < 7, "X方向", "Y方向") & ")"
             If g_sArrOneColumnPillarGraphList(7, i).IndexOf("NG") >= 0 Or g_sArrOneColumnPillarGraphList(7, i).IndexOf("不可") >= 0 Then
                 bPillarStress = False
                 ' In hybrid mode a pillar failure also fails the base result.
