@@ -813,7 +813,7 @@ Public Class fzGraph
 
     End Sub
 
-    Public Sub DrawPoint(ByVal g As Graphics, ByVal x1 As Double, ByVal y1 As Double, ByVal nColor As Integer, ByVal nLType As Integer, ByVal nLWidth As Integer)
+    Public Sub DrawPoint(ByVal g As Object, ByVal x1 As Double, ByVal y1 As Double, ByVal nColor As Integer, ByVal nLType As Integer, ByVal nLWidth As Integer)
 
         Dim iy1, ix1 As Double
         Dim nMode As Integer
@@ -927,7 +927,7 @@ Public Class fzGraph
     End Sub
 
 
-    Private Sub DrawCanvasArc(ByVal g As Graphics, ByVal sx As Single, ByVal sy As Single, ByVal sR As Single, ByVal sa As Single, ByVal ea As Single, ByVal nColor As Integer, ByVal nLType As Integer, ByVal nLWidth As Integer, ByVal mode As Integer)
+    Private Sub DrawCanvasArc(ByVal g As Object, ByVal sx As Single, ByVal sy As Single, ByVal sR As Single, ByVal sa As Single, ByVal ea As Single, ByVal nColor As Integer, ByVal nLType As Integer, ByVal nLWidth As Integer, ByVal mode As Integer)
 
         If (g_bPrinter) Then
         Else
@@ -936,7 +936,7 @@ Public Class fzGraph
 
     End Sub
 
-    Public Sub DrawArc(ByVal g As Graphics, ByVal x1 As Double, ByVal y1 As Double, ByVal rr As Double, ByVal sa As Double, ByVal ea As Double, ByVal nColor As Integer, ByVal nLType As Integer, ByVal nLWidth As Integer)
+    Public Sub DrawArc(ByVal g As Object, ByVal x1 As Double, ByVal y1 As Double, ByVal rr As Double, ByVal sa As Double, ByVal ea As Double, ByVal nColor As Integer, ByVal nLType As Integer, ByVal nLWidth As Integer)
 
         Dim ix1 As Integer
         Dim iy1 As Integer
@@ -949,7 +949,7 @@ Public Class fzGraph
 
     End Sub
 
-    Public Sub DrawPoly(ByVal g As Graphics, ByVal nPoly As Integer, ByVal nColor As Integer)
+    Public Sub DrawPoly(ByVal g As Object, ByVal nPoly As Integer, ByVal nColor As Integer)
 
         Dim k As Integer
         Dim nCount As Integer
