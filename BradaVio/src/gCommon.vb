@@ -1148,7 +1148,7 @@ Module gCommon
         If dVal > 0 Then
             roundEx = Int(dVal + 0.5)
         Else
-            roundEx = Int(dVal - 0.5)
+            roundEx = Fix(dVal - 0.5)
         End If
     End Function
     ''' <summary>
