@@ -339,9 +339,10 @@ Partial Public Class frmPrint
         PRaddText(100, r, "     (kN)", 8, 3)
         PRaddText(120, r, "/④合計耐力", 8, 3)
 
-        ' v_j keeps v_CorT's value from before the two printed cases. Each
+        ' v_j keeps the case that the main window's anchor tab shows (短期 or 終局). Each
         ' calcEachCase_PillarAnchor call rewrites the m_pillar results, so the call at 356
         ' recomputes with that value afterwards.
+        v_CorT = IIf(frmMain.rdoFinal.Checked, eCorT.enCORFinal, eCorT.enCORTemp)
         v_j = v_CorT
         v_CorT = eCorT.enCORTemp
         calcEachCase_PillarAnchor(v_CorT, True)
